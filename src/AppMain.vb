@@ -74,10 +74,8 @@ Public NotInheritable Class AppMain
 
 		' Initialize the application based on messaging
 		' architecture (Typically only necessary for localization projects)
-		With MicroFour.StrataFrame.UI.Localization
-			.MessageKeyType = MicroFour.StrataFrame.Messaging.MessageKeyDataType.XML
-			.MessageLocaleID = MicroFour.StrataFrame.UI.Localization.GetActiveLanguage("ApplicationBase")
-		End With
+		MicroFour.StrataFrame.UI.Localization.MessageKeyType = MicroFour.StrataFrame.Messaging.MessageKeyDataType.XML
+		MicroFour.StrataFrame.UI.Localization.MessageLocaleID = MicroFour.StrataFrame.UI.Localization.GetActiveLanguage("ApplicationBase")
 
 		'Retrieves the security preferences, such as "always block" permissions.
 		'This line should be called only once per application session.
