@@ -1,0 +1,3 @@
+Public Class TORLANORNavigator
+
+End Class
