@@ -7,12 +7,12 @@ Imports System.ComponentModel
 
 Public Class MainFrame
 
-    Private _MDI As New MdiClient
+    Private _MDI As MdiClient
 
     Public Sub New()
         InitializeComponent()
-        ' Adding the MdiClient to Controls makes this form an MDI container. It must run before
-        ' any child sets MdiParent = Me.
+        ' Setting IsMdiContainer makes this form an MDI container, under Mono as under .NET. It must
+        ' run before any child sets MdiParent = Me.
         SetMDI()
         AddHandlers()
         ' SecurityBasics.CurrentUser must already be set when this form is built.
@@ -109,8 +109,9 @@ Public Class MainFrame
 
     ' MDI 
     Private Sub SetMDI()
+        Me.IsMdiContainer = True
+        _MDI = Me.Controls.OfType(Of MdiClient)().First()
         _MDI.BackColor = Color.White
-        Me.Controls.Add(_MDI)
     End Sub
 
     Private Sub LaunchForm(ByVal FormType As Type)
