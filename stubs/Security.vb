@@ -107,8 +107,7 @@ Namespace MicroFour.StrataFrame.Security
         ' Shows the login form until a built-in account authenticates, the user leaves, or the
         ' maximum of failed attempts is reached. True only when a user authenticated.
         Public Shared Function ShowLoginAndAuthUser(ByVal allowAppExit As Boolean) As Boolean
-            Using form As Form = CType(Activator.CreateInstance(LoginFormType), Form)
-                Dim attempt As New LoginAttempt(CType(form, ILoginForm))
+            Using form As Form = CType(Activator.CreateInstance(LoginFormType), Form), attempt As New LoginAttempt(CType(form, ILoginForm))
 
                 attempt.LoginForm.AllowAppExit = allowAppExit
                 attempt.LoginForm.ShowDomainBox = SecurityBasics.AllowWindowsAuth
@@ -120,6 +119,7 @@ Namespace MicroFour.StrataFrame.Security
 
         ' Checks each attempt of one login form and counts the failures.
         Private Class LoginAttempt
+            Implements IDisposable
 
             Public ReadOnly LoginForm As ILoginForm
             Public Authenticated As Boolean
@@ -154,6 +154,11 @@ Namespace MicroFour.StrataFrame.Security
                 _DelayLeft = BusinessObjects.SFSPreferencesBO.RetryDelaySeconds
                 CountDown()
                 _DelayTimer.Enabled = _DelayLeft > 0
+            End Sub
+
+            ' Ends a retry delay that the closing of the form cut short.
+            Public Sub Dispose() Implements IDisposable.Dispose
+                _DelayTimer.Dispose()
             End Sub
 
             Private Sub _DelayTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _DelayTimer.Tick

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports MicroFour.StrataFrame.Application
 Imports MicroFour.StrataFrame.Messaging
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports MicroFour.StrataFrame.Security.BusinessObjects
 Imports MicroFour.StrataFrame.UI.Windows.Forms
 
