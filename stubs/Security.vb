@@ -193,7 +193,7 @@ Namespace MicroFour.StrataFrame.Security
         Public Shared SessionLockKey As Keys
 
         Private Shared _Locked As Boolean
-        Private Shared _LastInput As DateTime = DateTime.Now
+        Private Shared _LastInput As DateTime
         Private Shared WithEvents _IdleTimer As New Timer With {.Interval = 1000}
 
         Public Shared Sub StartSessionMonitoring()

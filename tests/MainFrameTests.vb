@@ -37,16 +37,17 @@ Public Class MainFrameTests
     Public Sub AThemeItemIsCheckedAloneAndSetsTheTheme()
         RunAsAdministrator(OnForm(Of MainFrame)(Sub(f)
                                                     Dim blackIce As Color = SidePanelColour(f)
+                                                    Dim checkedItems = Function() f.ThemeDropDown.DropDownItems.Cast(Of ToolStripMenuItem)().Where(Function(i) i.Checked)
                                                     f.BlueSkiesToolStripMenuItem.PerformClick()
                                                     Assert.Equal(ApplicationThemeName.BlueSkies, ApplicationTheme.Theme)
                                                     AssertNear(ApplicationTheme.ThemeProperties.ToolstripDropDownGradientEnd, SidePanelColour(f))
                                                     Assert.NotEqual(blackIce, SidePanelColour(f))
                                                     ' Clicking the checked item again leaves it checked.
                                                     f.BlueSkiesToolStripMenuItem.PerformClick()
-                                                    Assert.Equal({f.BlueSkiesToolStripMenuItem}, f.ThemeDropDown.DropDownItems.Cast(Of ToolStripMenuItem)().Where(Function(i) i.Checked))
+                                                    Assert.Equal({f.BlueSkiesToolStripMenuItem}, checkedItems())
                                                     f.WindowsColorsRefractedLightToolStripMenuItem.PerformClick()
                                                     Assert.Equal(ApplicationThemeName.AeroClassic, ApplicationTheme.Theme)
-                                                    Assert.Equal({f.WindowsColorsRefractedLightToolStripMenuItem}, f.ThemeDropDown.DropDownItems.Cast(Of ToolStripMenuItem)().Where(Function(i) i.Checked))
+                                                    Assert.Equal({f.WindowsColorsRefractedLightToolStripMenuItem}, checkedItems())
                                                 End Sub))
     End Sub
 
