@@ -91,16 +91,16 @@ Public NotInheritable Class AppMain
 		'The SessionLockKey specifies which key will force the lock screen to appear.
 		MicroFour.StrataFrame.Security.SessionLock.SessionLockKey = Keys.F11
 
-		'Name and password for the administrator user.
+		'Name and password for the administrator user; the password is a setting in App.config.
 		SecurityBasics.AdministratorUserName = "Administrator"
-		SecurityBasics.AdministratorPassword = "password"
+		SecurityBasics.AdministratorPassword = System.Configuration.ConfigurationManager.AppSettings("AdministratorPassword")
 
 		' Set the primary key for the administrator user.
 		SecurityBasics.AdministratorUserPk = -1
 
-		'Name and password for the security maintenance user.
+		'Name and password for the security maintenance user; the password is a setting in App.config.
 		SecurityBasics.SecurityMaintenanceUserName = "SecurityUser"
-		SecurityBasics.SecurityMaintenancePassword = "password"
+		SecurityBasics.SecurityMaintenancePassword = System.Configuration.ConfigurationManager.AppSettings("SecurityMaintenancePassword")
 
 		' Set the primary key for the security maintenance user.
 		SecurityBasics.SecurityMaintenanceUserPk = -2
